@@ -196,12 +196,16 @@ Public Class dlgChooseField
    ' by the button onclick code
    '
    Private Sub MoveList(ByVal vlbSender As ListBox, ByVal vlbReceiver As ListBox)
-      ' RemoveAt shifts the remaining selection, so the loop repeats until nothing is selected;
-      ' items arrive in list order.
-      Do While vlbSender.SelectedIndex > -1
-         vlbReceiver.Items.Add(vlbSender.Items(vlbSender.SelectedIndex))
-         vlbSender.Items.RemoveAt(vlbSender.SelectedIndex)
-      Loop
+      ' The selected items are taken before any is removed, since not every ListBox shifts the
+      ' remaining selection on RemoveAt (mono's does not); items arrive in list order.
+      Dim oItems(vlbSender.SelectedItems.Count - 1) As Object
+
+      vlbSender.SelectedItems.CopyTo(oItems, 0)
+      vlbSender.ClearSelected()
+      For Each oItem As Object In oItems
+         vlbReceiver.Items.Add(oItem)
+         vlbSender.Items.Remove(oItem)
+      Next
    End Sub
 
    ' All available fields will be used.

@@ -165,14 +165,19 @@ Public Class dlgChooseOrder
         End Try
     End Sub
     ''' <summary>
-    ''' SelectedIndex is always the lowest marked index, and removing it shifts the rest up, so
-    ''' items keep their relative order and are added at the end of the receiver.
+    ''' The marked items are taken in list order before any is removed, since not every ListBox
+    ''' shifts the remaining selection on RemoveAt (mono's does not), so items keep their
+    ''' relative order and are added at the end of the receiver.
     ''' </summary>
     Private Sub MoveList(ByVal vlbSender As ListBox, ByVal vlbReceiver As ListBox)
-        Do While vlbSender.SelectedIndex > -1
-            vlbReceiver.Items.Add(vlbSender.Items(vlbSender.SelectedIndex))
-            vlbSender.Items.RemoveAt(vlbSender.SelectedIndex)
-        Loop
+        Dim oItems(vlbSender.SelectedItems.Count - 1) As Object
+
+        vlbSender.SelectedItems.CopyTo(oItems, 0)
+        vlbSender.ClearSelected()
+        For Each oItem As Object In oItems
+            vlbReceiver.Items.Add(oItem)
+            vlbSender.Items.Remove(oItem)
+        Next
     End Sub
 
     Private Sub cmdAddAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAddAll.Click

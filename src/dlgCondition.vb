@@ -29,10 +29,10 @@ Public Class dlgCondition
                 End If
 
                 If m_nDataTypes(cboFields.SelectedIndex) = 7 AndAlso txtConstant.Text.Length > 0 Then
+                    txtConstant.Text = CDate(txtConstant.Text).ToString("yyyy-MM-dd")
                     If Not txtConstant.Text.Substring(0, 1) = "#" Then
                         .Append("#")
                     End If
-                    txtConstant.Text = CDate(txtConstant.Text).ToString("yyyy-MM-dd")
                 End If
 
                 If txtConstant.Text.Length > 0 Then
@@ -196,11 +196,15 @@ Public Class dlgCondition
         Dim lIndex As Integer
         Dim sField As String
         Dim lNumFields As Integer
+        Dim lEnd As Integer
 
         lNumFields = cboFields.Items.Count - 1
-        sField = m_sCondition.Substring(0, m_sCondition.IndexOf(" ")).Trim
+        ' A bracketed name such as Orders.[Ship Date] holds a space, so it ends after its "]".
+        lEnd = m_sCondition.IndexOf(" ")
+        If m_sCondition.IndexOf(".[") >= 0 AndAlso m_sCondition.IndexOf(".[") < lEnd Then lEnd = m_sCondition.IndexOf("]") + 1
+        sField = m_sCondition.Substring(0, lEnd).Trim
         Try
-            m_sCondition = m_sCondition.Substring(m_sCondition.IndexOf(" ") + 1).Trim
+            m_sCondition = m_sCondition.Substring(lEnd + 1).Trim
             For lIndex = 0 To lNumFields
                 If String.CompareOrdinal(sField.ToLower, cboFields.Items(lIndex).ToString.ToLower) = 0 Then
                     cboFields.SelectedIndex = lIndex
