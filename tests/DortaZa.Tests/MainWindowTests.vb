@@ -1,0 +1,96 @@
+''' <summary>
+''' frmMain on the sample database as Sub Main hands it on: site 1's connection and number.
+''' </summary>
+Public Class MainWindowTests
+
+    Private Shared Function OpenMain() As frmMain
+        Dim frm As New frmMain
+        frm.DataConnect = SampleDatabase.Connection
+        frm.Database = 1
+        frm.Show()
+        Return frm
+    End Function
+
+    ''' <summary>Answers the next T that opens, from inside its ShowDialog.</summary>
+    Private Shared Sub WhenShown(Of T As Form)(ByVal answer As Action(Of T))
+        Dim tmrWait As New Timer With {.Interval = 20}
+
+        AddHandler tmrWait.Tick,
+            Sub()
+                For Each frm As Form In Application.OpenForms
+                    If TypeOf frm Is T AndAlso frm.Visible Then
+                        tmrWait.Stop()
+                        answer(DirectCast(frm, T))
+                        Exit For
+                    End If
+                Next
+            End Sub
+        tmrWait.Start()
+    End Sub
+
+    <Fact>
+    Public Sub MainListsTheTablesAndRunShowsTheRowsOfTheQuery()
+        Dim frm As frmMain = OpenMain()
+
+        Assert.Equal({"tblSavedSQL", "Customers", "Orders", "OrderLines"}, ItemsOf(frm.cboTables.Items))
+        frm.cboTables.SelectedItem = "Orders"
+        Assert.Equal("SELECT * FROM Orders", frm.txtSQL.Text)
+        frm.cmdRun.PerformClick()
+        Assert.Equal(4, frm.dgvRows.Rows.Count)
+
+        ' An edited query, with a date as the Condition dialog writes it.
+        frm.txtSQL.Text = "SELECT Orders.Id FROM Orders WHERE Orders.[Ship Date] = #2024-01-05#"
+        frm.cmdRun.PerformClick()
+        Assert.Equal({1L, 3L}, frm.dgvRows.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value))
+        frm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub EachDialogChangesTheQueryShownAndANewTableStartsAnew()
+        Dim frm As frmMain = OpenMain()
+
+        frm.cboTables.SelectedItem = "Customers"
+        WhenShown(Of dlgJoins)(Sub(dlg)
+                                   dlg.cboJoins.SelectedIndex = 0
+                                   dlg.OK_Button.PerformClick()
+                               End Sub)
+        frm.cmdJoins.PerformClick()
+        WhenShown(Of dlgChooseField)(Sub(dlg)
+                                         dlg.lbUnselected.SetSelected(dlg.lbUnselected.Items.IndexOf("Customers.Name"), True)
+                                         dlg.lbUnselected.SetSelected(dlg.lbUnselected.Items.IndexOf("Orders.Amount"), True)
+                                         dlg.cmdAddOne.PerformClick()
+                                         dlg.OK_Button.PerformClick()
+                                     End Sub)
+        frm.cmdFields.PerformClick()
+        WhenShown(Of dlgCondition)(Sub(dlg)
+                                       dlg.cboFields.SelectedItem = "Customers.City"
+                                       dlg.txtConstant.Text = "Leeds"
+                                       dlg.OK_Button.PerformClick()
+                                   End Sub)
+        frm.cmdCondition.PerformClick()
+        WhenShown(Of dlgChooseOrder)(Sub(dlg)
+                                         dlg.lbUnselected.SetSelected(dlg.lbUnselected.Items.IndexOf("Orders.Amount"), True)
+                                         dlg.cmdAddOne.PerformClick()
+                                         dlg.rbDescOrder.Checked = True
+                                         dlg.OK_Button.PerformClick()
+                                     End Sub)
+        frm.cmdOrder.PerformClick()
+
+        Assert.Equal("SELECT Customers.Name, Orders.Amount FROM Customers INNER JOIN Orders ON Customers.Id = Orders.CustomerId" &
+                     " WHERE Customers.City = 'Leeds' ORDER BY Orders.Amount DESC", frm.txtSQL.Text)
+        frm.cmdRun.PerformClick()
+        Assert.Equal({210.0, 120.5, 35.0}, frm.dgvRows.Rows.Cast(Of DataGridViewRow).Select(Function(r) CDbl(r.Cells(1).Value)))
+
+        WhenShown(Of dlgRecall)(Sub(dlg)
+                                    dlg.cboSQL.SelectedIndex = 0
+                                    dlg.OK_Button.PerformClick()
+                                End Sub)
+        frm.cmdRecall.PerformClick()
+        Assert.Equal("SELECT * FROM Customers WHERE Customers.City = 'Leeds'", frm.txtSQL.Text)
+
+        frm.cboTables.SelectedItem = "Orders"
+        Assert.Equal("SELECT * FROM Orders", frm.txtSQL.Text)
+        frm.Close()
+    End Sub
+
+End Class
