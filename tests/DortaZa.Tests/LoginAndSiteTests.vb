@@ -1,14 +1,25 @@
 Public Class LoginAndSiteTests
 
     <Fact>
-    Public Sub LoginRefusesACloseUntilAdminGivesThePassword()
+    Public Sub LoginRefusesWrongCredentialsAndAnyCloseUntilAdminGivesThePassword()
         Dim frm As New LoginForm1
+        Dim bWarned As Boolean
 
         frm.Show()
         frm.Close()
         Assert.True(frm.Visible)
 
         frm.UsernameTextBox.Text = "Admin"
+        frm.PasswordTextBox.Text = "wrong"
+        WhenShown(Of Form)(Sub(msg)
+                               bWarned = True
+                               msg.Close()
+                           End Sub, "Invalid Credentials")
+        frm.OK.PerformClick()
+        Assert.True(bWarned)
+        Assert.True(frm.Visible)
+        Assert.Equal({"Admin", "wrong"}, {frm.UsernameTextBox.Text, frm.PasswordTextBox.Text})
+
         frm.PasswordTextBox.Text = "<PASSWORD>"
         frm.OK.PerformClick()
         Assert.True(frm.IsDisposed)

@@ -11,23 +11,6 @@ Public Class MainWindowTests
         Return frm
     End Function
 
-    ''' <summary>Answers the next T that opens, from inside its ShowDialog.</summary>
-    Private Shared Sub WhenShown(Of T As Form)(ByVal answer As Action(Of T))
-        Dim tmrWait As New Timer With {.Interval = 20}
-
-        AddHandler tmrWait.Tick,
-            Sub()
-                For Each frm As Form In Application.OpenForms
-                    If TypeOf frm Is T AndAlso frm.Visible Then
-                        tmrWait.Stop()
-                        answer(DirectCast(frm, T))
-                        Exit For
-                    End If
-                Next
-            End Sub
-        tmrWait.Start()
-    End Sub
-
     <Fact>
     Public Sub MainListsTheTablesAndRunShowsTheRowsOfTheQuery()
         Dim frm As frmMain = OpenMain()
@@ -42,6 +25,18 @@ Public Class MainWindowTests
         frm.txtSQL.Text = "SELECT Orders.Id FROM Orders WHERE Orders.[Ship Date] = #2024-01-05#"
         frm.cmdRun.PerformClick()
         Assert.Equal({1L, 3L}, frm.dgvRows.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value))
+
+        ' A query that the database refuses shows its message; the window and its rows stay.
+        Dim bWarned As Boolean
+        frm.txtSQL.Text = "SELECT Orders.Nothing FROM Orders"
+        WhenShown(Of Form)(Sub(msg)
+                               bWarned = True
+                               msg.Close()
+                           End Sub, "Run")
+        frm.cmdRun.PerformClick()
+        Assert.True(bWarned)
+        Assert.True(frm.Visible)
+        Assert.Equal(2, frm.dgvRows.Rows.Count)
         frm.Close()
     End Sub
 

@@ -30,4 +30,24 @@ Friend Module SampleDatabase
         Return items.Cast(Of Object).Select(Function(o) o.ToString).ToArray
     End Function
 
+    ''' <summary>
+    ''' Answers the next T that opens (with the caption sText, where given), from inside its
+    ''' ShowDialog or MsgBox.
+    ''' </summary>
+    Friend Sub WhenShown(Of T As Form)(ByVal answer As Action(Of T), Optional ByVal sText As String = Nothing)
+        Dim tmrWait As New Timer With {.Interval = 20}
+
+        AddHandler tmrWait.Tick,
+            Sub()
+                For Each frm As Form In Application.OpenForms
+                    If TypeOf frm Is T AndAlso frm.Visible AndAlso (sText Is Nothing OrElse frm.Text = sText) Then
+                        tmrWait.Stop()
+                        answer(DirectCast(frm, T))
+                        Exit For
+                    End If
+                Next
+            End Sub
+        tmrWait.Start()
+    End Sub
+
 End Module
