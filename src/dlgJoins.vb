@@ -60,10 +60,8 @@ Public Class dlgJoins
         Dim sb As System.Text.StringBuilder
 
         'get all the joins
-        Restrictions(2) = m_sTable
-
-        ' In the OLE DB Foreign_Keys restrictions, index 2 is PK_TABLE_NAME; the entries left
-        ' Nothing do not filter.
+        ' In the OLE DB Foreign_Keys restrictions, index 2 is PK_TABLE_NAME; none is set, since
+        ' the table may stand on either side, and the loop below keeps its keys.
         dtSchema = m_dbSelteZo.GetOleDbSchemaTable(OleDb.OleDbSchemaGuid.Foreign_Keys, Restrictions)
 
         sb = New System.Text.StringBuilder
@@ -104,7 +102,7 @@ Public Class dlgJoins
                 Next dr
             End With
 
-            If m_sJoinedTable.Length > 0 Then cboJoins.SelectedText = m_sJoinedTable
+            If m_sJoinedTable.Length > 0 Then cboJoins.SelectedItem = m_sJoinedTable
 
         Finally
             Restrictions = Nothing
