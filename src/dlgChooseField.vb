@@ -167,6 +167,7 @@ Public Class dlgChooseField
             For iCount = 0 To lbUnselected.Items.Count - 1
                If String.CompareOrdinal(sTest, lbUnselected.Items.Item(iCount).ToString) = 0 Then
                   lbUnselected.SetSelected(iCount, True)
+                  MoveList(lbUnselected, lbSelected)
                   Exit For
                End If
             Next iCount

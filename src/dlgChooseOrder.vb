@@ -14,14 +14,14 @@ Public Class dlgChooseOrder
                     sbString.Append(", ")
                 End If
                 sbString.Append(lbSelected.Items(I).ToString)
+                ' The direction word follows each column, since SQL applies it to one column
+                ' only; DecodeSelection reads it from the last one.
+                If rbAscOrder.Checked Then
+                    sbString.Append(" ASC")
+                Else
+                    sbString.Append(" DESC")
+                End If
             Next
-            ' The direction word is written once, after the last column, which is where
-            ' DecodeSelection reads it from.
-            If rbAscOrder.Checked Then
-                sbString.Append(" ASC")
-            Else
-                sbString.Append(" DESC")
-            End If
             m_sSelection = sbString.ToString
             sbString.Length = 0
             Me.DialogResult = Windows.Forms.DialogResult.OK
@@ -124,8 +124,9 @@ Public Class dlgChooseOrder
         Try
             If m_sSelection.Length > 0 Then
                 ' The direction is the word after the last space, and any word other than ASC
-                ' counts as descending. For "Orders.ID, Orders.[Ship Date] DESC" this gives
-                ' "DESC", and the rest is "Orders.ID, Orders.[Ship Date]".
+                ' counts as descending. For "Orders.ID DESC, Orders.[Ship Date] DESC" this gives
+                ' "DESC", and the rest, without the word after each column, is
+                ' "Orders.ID, Orders.[Ship Date]".
                 sItem = m_sSelection.Substring(m_sSelection.LastIndexOf(" ") + 1)
                 If String.CompareOrdinal(sItem.ToUpper, "ASC") = 0 Then
                     rbAscOrder.Checked = True
@@ -134,7 +135,7 @@ Public Class dlgChooseOrder
                     rbAscOrder.Checked = False
                     rbDescOrder.Checked = True
                 End If
-                m_sSelection = m_sSelection.Substring(0, m_sSelection.LastIndexOf(" "))
+                m_sSelection = m_sSelection.Substring(0, m_sSelection.LastIndexOf(" ")).Replace(" " & sItem & ",", ",")
             Else
                 ' An empty earlier choice defaults to ascending.
                 rbAscOrder.Checked = True
@@ -146,6 +147,7 @@ Public Class dlgChooseOrder
                 For I = 0 To lbUnselected.Items.Count - 1
                     If String.CompareOrdinal(sItem, lbUnselected.Items(I).ToString) = 0 Then
                         lbUnselected.SetSelected(I, True)
+                        MoveList(lbUnselected, lbSelected)
                         Exit For
                     End If
                 Next
@@ -157,8 +159,7 @@ Public Class dlgChooseOrder
                     Exit For
                 End If
             Next
-            ' MoveList takes the marked items in list order, so restored columns come back in
-            ' schema order rather than in their saved order.
+            ' Each restored column is moved as it is found, so the columns keep their saved order.
             MoveList(lbUnselected, lbSelected)
         Finally
             sItem = Nothing
