@@ -15,6 +15,8 @@ Public Class dlgCondition
 
         Dim sSQLCondition As New System.Text.StringBuilder
 
+        ' With no field picked there is no condition to build, so the dialog stays open.
+        If cboFields.SelectedIndex < 0 Then Exit Sub
         Try
             With sSQLCondition
                 .Append(cboFields.Text)
