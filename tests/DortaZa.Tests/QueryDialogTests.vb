@@ -28,11 +28,14 @@ Public Class QueryDialogTests
         Assert.Equal({"*"}, ItemsOf(dlg.lbSelected.Items))
         MarkAll(dlg.lbUnselected, "Customers.Name", "Orders.[Ship Date]")
         dlg.cmdAddOne.PerformClick()
+        MarkAll(dlg.lbUnselected, "Customers.Id")
+        dlg.cmdAddOne.PerformClick()
         dlg.OK_Button.PerformClick()
-        Assert.Equal("Customers.Name, Orders.[Ship Date]", dlg.CurrentSelection)
+        Assert.Equal("Customers.Name, Orders.[Ship Date], Customers.Id", dlg.CurrentSelection)
 
+        ' The choice comes back in its own order, not in the order of the columns.
         dlg = OpenFields(dlg.CurrentSelection)
-        Assert.Equal({"Customers.Name", "Orders.[Ship Date]"}, ItemsOf(dlg.lbSelected.Items))
+        Assert.Equal({"Customers.Name", "Orders.[Ship Date]", "Customers.Id"}, ItemsOf(dlg.lbSelected.Items))
         Assert.DoesNotContain("Customers.Name", ItemsOf(dlg.lbUnselected.Items))
         dlg.Close()
     End Sub
@@ -70,16 +73,20 @@ Public Class QueryDialogTests
         Dim dlg As dlgChooseOrder = OpenOrder("")
 
         Assert.True(dlg.rbAscOrder.Checked)
-        MarkAll(dlg.lbUnselected, "Orders.[Ship Date]", "Orders.Amount")
+        MarkAll(dlg.lbUnselected, "Orders.Amount")
+        dlg.cmdAddOne.PerformClick()
+        MarkAll(dlg.lbUnselected, "Orders.[Ship Date]")
         dlg.cmdAddOne.PerformClick()
         dlg.rbDescOrder.Checked = True
         dlg.OK_Button.PerformClick()
-        Assert.Equal("Orders.[Ship Date], Orders.Amount DESC", dlg.CurrentSelection)
+        Assert.Equal("Orders.Amount DESC, Orders.[Ship Date] DESC", dlg.CurrentSelection)
 
+        ' The columns come back in their sort priority, not in the order of the table.
         dlg = OpenOrder(dlg.CurrentSelection)
         Assert.True(dlg.rbDescOrder.Checked)
-        Assert.Equal({"Orders.[Ship Date]", "Orders.Amount"}, ItemsOf(dlg.lbSelected.Items))
-        dlg.Close()
+        Assert.Equal({"Orders.Amount", "Orders.[Ship Date]"}, ItemsOf(dlg.lbSelected.Items))
+        dlg.OK_Button.PerformClick()
+        Assert.Equal("Orders.Amount DESC, Orders.[Ship Date] DESC", dlg.CurrentSelection)
 
         dlg = OpenOrder("Orders.Id ASC")
         Assert.True(dlg.rbAscOrder.Checked)
@@ -119,6 +126,13 @@ Public Class QueryDialogTests
         Assert.Equal("'Le%'", dlg.txtConstant.Text)
         dlg.OK_Button.PerformClick()
         Assert.Equal("Customers.City LIKE 'Le%'", dlg.CurrentCondition)
+
+        ' OK with no field picked leaves the dialog open.
+        dlg = OpenCondition("")
+        dlg.OK_Button.PerformClick()
+        Assert.True(dlg.Visible)
+        Assert.Equal(DialogResult.None, dlg.DialogResult)
+        dlg.Close()
     End Sub
 
     <Fact>
@@ -140,15 +154,16 @@ Public Class QueryDialogTests
         Dim dlg As New dlgJoins
 
         dlg.Database = SampleDatabase.Connection
-        dlg.TableName = "Customers"
+        ' Orders holds the key to Customers and OrderLines holds the key to Orders.
+        dlg.TableName = "Orders"
         dlg.JoinedTable = ""
         dlg.Show()
-        Assert.Equal({"Orders"}, ItemsOf(dlg.cboJoins.Items))
-        dlg.cboJoins.SelectedIndex = 0
+        Assert.Equal({"Customers", "OrderLines"}, ItemsOf(dlg.cboJoins.Items).OrderBy(Function(s) s))
+        dlg.cboJoins.SelectedIndex = dlg.cboJoins.Items.IndexOf("Customers")
         dlg.OK_Button.PerformClick()
 
         Assert.Equal(DialogResult.OK, dlg.DialogResult)
-        Assert.Equal("Orders", dlg.JoinedTable)
+        Assert.Equal("Customers", dlg.JoinedTable)
         Assert.Equal("Customers.Id = Orders.CustomerId", dlg.CurrentJoin)
     End Sub
 
