@@ -55,8 +55,7 @@ Namespace Global.System.Data.OleDb
         End Function
 
         ''' <summary>
-        ''' Foreign_Keys rows as OLE DB gives them, restricted by PK_TABLE_NAME (index 2) and
-        ''' FK_TABLE_NAME (index 5) where those are given.
+        ''' Foreign_Keys rows as OLE DB gives them, all of them: the one caller sets no restriction.
         ''' </summary>
         Public Function GetOleDbSchemaTable(ByVal schema As Guid, ByVal restrictions() As Object) As DataTable
             Dim dtKeys As New DataTable("Foreign_Keys")
@@ -65,18 +64,9 @@ Namespace Global.System.Data.OleDb
                 dtKeys.Columns.Add(sName, GetType(String))
             Next
             For Each dr As DataRow In m_dbSqlite.GetSchema("ForeignKeys").Rows
-                If Matches(restrictions, 2, dr("FKEY_TO_TABLE")) AndAlso Matches(restrictions, 5, dr("TABLE_NAME")) Then
-                    dtKeys.Rows.Add(dr("FKEY_TO_TABLE"), dr("FKEY_TO_COLUMN"), dr("TABLE_NAME"), dr("FKEY_FROM_COLUMN"))
-                End If
+                dtKeys.Rows.Add(dr("FKEY_TO_TABLE"), dr("FKEY_TO_COLUMN"), dr("TABLE_NAME"), dr("FKEY_FROM_COLUMN"))
             Next
             Return dtKeys
-        End Function
-
-        Private Shared Function Matches(ByVal restrictions() As Object, ByVal nIndex As Integer, ByVal oValue As Object) As Boolean
-            If restrictions Is Nothing OrElse restrictions.Length <= nIndex OrElse restrictions(nIndex) Is Nothing Then
-                Return True
-            End If
-            Return String.Compare(restrictions(nIndex).ToString, oValue.ToString, True) = 0
         End Function
     End Class
 
