@@ -51,8 +51,7 @@ Public Class MainWindowTests
                                End Sub)
         frm.cmdJoins.PerformClick()
         WhenShown(Of dlgChooseField)(Sub(dlg)
-                                         dlg.lbUnselected.SetSelected(dlg.lbUnselected.Items.IndexOf("Customers.Name"), True)
-                                         dlg.lbUnselected.SetSelected(dlg.lbUnselected.Items.IndexOf("Orders.Amount"), True)
+                                         MarkAll(dlg.lbUnselected, "Customers.Name", "Orders.Amount")
                                          dlg.cmdAddOne.PerformClick()
                                          dlg.OK_Button.PerformClick()
                                      End Sub)
@@ -64,7 +63,7 @@ Public Class MainWindowTests
                                    End Sub)
         frm.cmdCondition.PerformClick()
         WhenShown(Of dlgChooseOrder)(Sub(dlg)
-                                         dlg.lbUnselected.SetSelected(dlg.lbUnselected.Items.IndexOf("Orders.Amount"), True)
+                                         MarkAll(dlg.lbUnselected, "Orders.Amount")
                                          dlg.cmdAddOne.PerformClick()
                                          dlg.rbDescOrder.Checked = True
                                          dlg.OK_Button.PerformClick()

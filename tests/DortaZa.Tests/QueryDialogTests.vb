@@ -4,12 +4,6 @@
 ''' </summary>
 Public Class QueryDialogTests
 
-    Private Shared Sub MarkAll(ByVal lb As ListBox, ByVal ParamArray sItems() As String)
-        For Each sItem As String In sItems
-            lb.SetSelected(lb.Items.IndexOf(sItem), True)
-        Next
-    End Sub
-
     Private Shared Function OpenFields(ByVal sSelection As String) As dlgChooseField
         Dim dlg As New dlgChooseField
         dlg.Database = SampleDatabase.Connection

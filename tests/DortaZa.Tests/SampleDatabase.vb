@@ -30,6 +30,13 @@ Friend Module SampleDatabase
         Return items.Cast(Of Object).Select(Function(o) o.ToString).ToArray
     End Function
 
+    ''' <summary>Marks the named items of a list box, as a user's clicks do.</summary>
+    Friend Sub MarkAll(ByVal lb As ListBox, ByVal ParamArray sItems() As String)
+        For Each sItem As String In sItems
+            lb.SetSelected(lb.Items.IndexOf(sItem), True)
+        Next
+    End Sub
+
     ''' <summary>
     ''' Answers the next T that opens (with the caption sText, where given), from inside its
     ''' ShowDialog or MsgBox.
