@@ -60,7 +60,7 @@ Public Class dlgChooseOrder
             m_sSelection = String.Intern(value)
         End Set
     End Property
-    Private Sub dlgChooseField_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub dlgChooseOrder_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim newTable As New Data.DataTable
         Dim rwInsert As Data.DataRow
         Dim sbString As New System.Text.StringBuilder
