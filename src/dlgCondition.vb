@@ -24,13 +24,13 @@ Public Class dlgCondition
                 .Append(cboOperators.Text)
                 .Append(" ")
 
-                If m_nDataTypes(cboFields.SelectedIndex) = 130 AndAlso _
+                If m_nDataTypes(cboFields.SelectedIndex) = OleDb.OleDbType.WChar AndAlso _
                    txtConstant.Text.Length > 0 AndAlso _
                    Not txtConstant.Text.Substring(0, 1) = "'" Then
                     .Append("'")
                 End If
 
-                If m_nDataTypes(cboFields.SelectedIndex) = 7 AndAlso txtConstant.Text.Length > 0 Then
+                If m_nDataTypes(cboFields.SelectedIndex) = OleDb.OleDbType.Date AndAlso txtConstant.Text.Length > 0 Then
                     txtConstant.Text = CDate(txtConstant.Text).ToString("yyyy-MM-dd")
                     If Not txtConstant.Text.Substring(0, 1) = "#" Then
                         .Append("#")
@@ -43,12 +43,12 @@ Public Class dlgCondition
                     .Append("0")
                 End If
 
-                If m_nDataTypes(cboFields.SelectedIndex) = 7 AndAlso txtConstant.Text.Length > 0 AndAlso _
+                If m_nDataTypes(cboFields.SelectedIndex) = OleDb.OleDbType.Date AndAlso txtConstant.Text.Length > 0 AndAlso _
                 Not txtConstant.Text.Substring(txtConstant.Text.Length - 1, 1) = "#" Then
                     .Append("#")
                 End If
 
-                If m_nDataTypes(cboFields.SelectedIndex) = 130 AndAlso _
+                If m_nDataTypes(cboFields.SelectedIndex) = OleDb.OleDbType.WChar AndAlso _
                    txtConstant.Text.Length > 0 AndAlso _
                    Not txtConstant.Text.Substring(txtConstant.Text.Length - 1, 1) = "'" Then
                     .Append("'")

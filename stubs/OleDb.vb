@@ -42,16 +42,15 @@ Namespace Global.System.Data.OleDb
             Return dt
         End Function
 
-        ' 130 text (adWChar), 7 date (adDate), 3 whole number (adInteger), 5 other number (adDouble).
         Private Shared Function OleDbTypeCode(ByVal sTypeName As String) As Integer
             If sTypeName.Contains("char") OrElse sTypeName.Contains("text") OrElse sTypeName.Contains("clob") Then
-                Return 130
+                Return OleDbType.WChar
             ElseIf sTypeName.Contains("date") OrElse sTypeName.Contains("time") Then
-                Return 7
+                Return OleDbType.Date
             ElseIf sTypeName.Contains("int") Then
-                Return 3
+                Return OleDbType.Integer
             End If
-            Return 5
+            Return OleDbType.Double
         End Function
 
         ''' <summary>
