@@ -24,7 +24,7 @@ Public Class dlgJoins
             CurrentJoin = m_sJoin
         End Get
         Set(ByVal value As String)
-            m_sJoin = [String].Intern(value)
+            m_sJoin = String.Intern(value)
         End Set
     End Property
 
@@ -36,7 +36,7 @@ Public Class dlgJoins
         Set(ByVal value As String)
             ' String.Intern throws on Nothing. Load reads the Length of this value, so set it,
             ' even to an empty string, before showing the dialog.
-            m_sJoinedTable = [String].Intern(value)
+            m_sJoinedTable = String.Intern(value)
         End Set
     End Property
 
@@ -48,7 +48,7 @@ Public Class dlgJoins
 
     Public WriteOnly Property TableName() As String
         Set(ByVal value As String)
-            m_sTable = [String].Intern(value)
+            m_sTable = String.Intern(value)
         End Set
     End Property
 
