@@ -61,8 +61,8 @@ Public Class dlgChooseOrder
         End Set
     End Property
     Private Sub dlgChooseOrder_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        Dim newTable As New Data.DataTable
-        Dim rwInsert As Data.DataRow
+        Dim dtColumns As New Data.DataTable
+        Dim rwColumn As Data.DataRow
         Dim sbString As New System.Text.StringBuilder
         Dim sRestrictions(3) As String
 
@@ -73,18 +73,18 @@ Public Class dlgChooseOrder
         Try
             ' Restriction slot 2 is the table name, and column 3 of each schema row is the column
             ' name.
-            newTable = m_dbSelteZo.GetSchema("Columns", sRestrictions)
-            For Each rwInsert In newTable.Rows
+            dtColumns = m_dbSelteZo.GetSchema("Columns", sRestrictions)
+            For Each rwColumn In dtColumns.Rows
                 sbString.Length = 0
                 sbString.Append(m_sTable)
                 sbString.Append(".")
                 ' Only names with a space after the first character are bracketed, for example
                 ' "Orders.[Ship Date]", so that DecodeSelection can match the same text.
-                If rwInsert(3).ToString.IndexOf(" ") > 0 Then
+                If rwColumn(3).ToString.IndexOf(" ") > 0 Then
                     sbString.Append("[")
                 End If
-                sbString.Append(rwInsert(3).ToString)
-                If rwInsert(3).ToString.IndexOf(" ") > 0 Then
+                sbString.Append(rwColumn(3).ToString)
+                If rwColumn(3).ToString.IndexOf(" ") > 0 Then
                     sbString.Append("]")
                 End If
                 lbUnselected.Items.Add(sbString.ToString)
@@ -93,16 +93,16 @@ Public Class dlgChooseOrder
             ' joined table.
             If m_sJoinedTable.Length > 0 Then
                 sRestrictions(2) = m_sJoinedTable
-                newTable = m_dbSelteZo.GetSchema("Columns", sRestrictions)
-                For Each rwInsert In newTable.Rows
+                dtColumns = m_dbSelteZo.GetSchema("Columns", sRestrictions)
+                For Each rwColumn In dtColumns.Rows
                     sbString.Length = 0
                     sbString.Append(m_sJoinedTable)
                     sbString.Append(".")
-                    If rwInsert(3).ToString.IndexOf(" ") > 0 Then
+                    If rwColumn(3).ToString.IndexOf(" ") > 0 Then
                         sbString.Append("[")
                     End If
-                    sbString.Append(rwInsert(3).ToString)
-                    If rwInsert(3).ToString.IndexOf(" ") > 0 Then
+                    sbString.Append(rwColumn(3).ToString)
+                    If rwColumn(3).ToString.IndexOf(" ") > 0 Then
                         sbString.Append("]")
                     End If
                     lbUnselected.Items.Add(sbString.ToString)
