@@ -4,7 +4,7 @@ Public Class LoginForm1
     ''' Stays False until OK or Cancel succeeds; while False, FormClosing refuses every close
     ''' attempt.
     ''' </summary>
-    Private bStatus As Boolean = False
+    Private bCloseAllowed As Boolean = False
 
     Public Sub New()
         MyBase.New()
@@ -17,7 +17,7 @@ Public Class LoginForm1
     Private Sub OK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK.Click
         If (Me.UsernameTextBox.Text = "Admin") And (Me.PasswordTextBox.Text = "<PASSWORD>") Then
             ' Must be set before Close, or FormClosing cancels the close.
-            bStatus = True
+            bCloseAllowed = True
             Me.Close()
             Exit Sub
         Else
@@ -29,16 +29,16 @@ Public Class LoginForm1
     Private Sub Cancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel.Click
         ' Set first so the close is not vetoed; End then terminates the whole application. Escape
         ' also reaches here through CancelButton.
-        bStatus = True
+        bCloseAllowed = True
         Me.Close()
         End
     End Sub
 
     Private Sub LoginForm1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim strString As New System.Text.StringBuilder
+        Dim sbDisclaimer As New System.Text.StringBuilder
 
 
-        With strString
+        With sbDisclaimer
             .Append("By login on you agree to the following")
             .Append(System.Environment.NewLine)
             .Append(System.Environment.NewLine)
@@ -66,12 +66,12 @@ Public Class LoginForm1
         End With
 
         ' Label1 is AutoSize, so it grows to fit these lines.
-        Label1.Text = strString.ToString
+        Label1.Text = sbDisclaimer.ToString
     End Sub
 
     Private Sub LoginForm1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' The control box is hidden, so only OK or Cancel can close the dialog.
-        If (bStatus = False) Then
+        If (bCloseAllowed = False) Then
             e.Cancel = True
         End If
     End Sub
