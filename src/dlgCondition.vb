@@ -130,7 +130,7 @@ Public Class dlgCondition
     Private Sub dlgCondition_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim dt As New DataTable
         Dim dr As DataRow
-        Dim sSQLCondition As New System.Text.StringBuilder
+        Dim sbField As New System.Text.StringBuilder
         Dim lNumFields As Integer
         Dim oRestrictions() As String = {Nothing, Nothing, m_sTable, Nothing}
 
@@ -140,17 +140,17 @@ Public Class dlgCondition
             lNumFields = 0
             ReDim m_nDataTypes(dt.Rows.Count)
             For Each dr In dt.Rows
-                sSQLCondition.Length = 0
-                sSQLCondition.Append(m_sTable)
-                sSQLCondition.Append(".")
+                sbField.Length = 0
+                sbField.Append(m_sTable)
+                sbField.Append(".")
                 If dr("COLUMN_NAME").ToString.IndexOf(" ") > 0 Then
-                    sSQLCondition.Append("[")
+                    sbField.Append("[")
                 End If
-                sSQLCondition.Append(dr("COLUMN_NAME").ToString)
+                sbField.Append(dr("COLUMN_NAME").ToString)
                 If dr("COLUMN_NAME").ToString.IndexOf(" ") > 0 Then
-                    sSQLCondition.Append("]")
+                    sbField.Append("]")
                 End If
-                cboFields.Items.Add(sSQLCondition.ToString)
+                cboFields.Items.Add(sbField.ToString)
                 m_nDataTypes(lNumFields) = CInt(dr("DATA_TYPE"))
                 lNumFields += 1
             Next
@@ -161,17 +161,17 @@ Public Class dlgCondition
                 ReDim Preserve m_nDataTypes(UBound(m_nDataTypes) + dt.Rows.Count)
 
                 For Each dr In dt.Rows
-                    sSQLCondition.Length = 0
-                    sSQLCondition.Append(m_sJoinedTable)
-                    sSQLCondition.Append(".")
+                    sbField.Length = 0
+                    sbField.Append(m_sJoinedTable)
+                    sbField.Append(".")
                     If dr("COLUMN_NAME").ToString.IndexOf(" ") > 0 Then
-                        sSQLCondition.Append("[")
+                        sbField.Append("[")
                     End If
-                    sSQLCondition.Append(dr("COLUMN_NAME").ToString)
+                    sbField.Append(dr("COLUMN_NAME").ToString)
                     If dr("COLUMN_NAME").ToString.IndexOf(" ") > 0 Then
-                        sSQLCondition.Append("]")
+                        sbField.Append("]")
                     End If
-                    cboFields.Items.Add(sSQLCondition.ToString)
+                    cboFields.Items.Add(sbField.ToString)
                     m_nDataTypes(lNumFields) = CInt(dr("DATA_TYPE"))
                     lNumFields += 1
                 Next
@@ -183,9 +183,9 @@ Public Class dlgCondition
                 cboOperators.SelectedIndex = 0
             End If
         Finally
-            sSQLCondition.Length = 0
-            sSQLCondition.Capacity = 0
-            sSQLCondition = Nothing
+            sbField.Length = 0
+            sbField.Capacity = 0
+            sbField = Nothing
             oRestrictions = Nothing
         End Try
     End Sub
